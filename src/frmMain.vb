@@ -13,11 +13,9 @@ Partial Public Class frmMain
     Dim fln, result As Object
     Dim fname As String
     ''' <summary>
-    ''' This is the running byte total across every category. As an Integer it holds at most
-    ''' 2,147,483,647 bytes (about 2 GB). A sum past that throws OverflowException inside the Try,
-    ''' after the file was already deleted.
+    ''' This is the running byte total across every category.
     ''' </summary>
-    Dim i As Integer
+    Dim i As Double
     ''' <summary>
     ''' Log collects the report text built during the run. Exception keeps only the most recent
     ''' error message.
@@ -49,6 +47,12 @@ Partial Public Class frmMain
     Friend WithEvents picAppNO As System.Windows.Forms.PictureBox
     Friend WithEvents cmdLog As System.Windows.Forms.Button
     Friend WithEvents picWait As System.Windows.Forms.PictureBox
+
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Drive = Environ("SystemDrive") & "\"
+        Documents = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+        If My.Settings.Name = "" Then My.Settings.Name = Environment.UserName
+    End Sub
 
 #Region "Temp"
     Private Sub CleanDownloads_Click()
@@ -83,7 +87,7 @@ Partial Public Class frmMain
         Dim FileName As String
         ' These single-file blocks have no Try. An exception from FileLen or Delete leaves the
         ' method, and the loops below do not run.
-        If My.Computer.FileSystem.FileExists(Drive & " WINDOWS\setupapi.log") Then
+        If My.Computer.FileSystem.FileExists(Drive & "WINDOWS\setupapi.log") Then
             fname = Drive & "WINDOWS\setupapi.log"
             fln = FileLen(Trim(fname))
             result = CInt(fln / 1024) & "KB"
@@ -313,20 +317,18 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
-    Private Sub cmdScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdScan.Click
         ' The choice between Scan and ScanOther rests only on "XP" appearing in the OS name.
         If My.Computer.Info.OSFullName.Contains("XP") Then
             Scan()
         Else
             ScanOther()
         End If
-        Scan()
         progBar.Visible = False
         lblDone.Visible = True
         cmdLog.Visible = True
         picWait.Visible = False
-        ' i holds the byte total here. It is an Integer, so the divided value is rounded back to a
-        ' whole number before display: 3,500,000 bytes gives 3.34, stored as 3, shown as "3 MB".
+        ' i holds the byte total here: 3,500,000 bytes is shown as "3.34 MB".
         If i > 1024 * 1024 Then
             i = i / 1024 / 1024
             lblDone.Text = (Math.Round(i, 2)) & " MB can be deleted"
@@ -336,6 +338,44 @@ Partial Public Class frmMain
         Else
             lblDone.Text = (Math.Round(i, 2)) & " bytes can be deleted"
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Scan runs every cleaner, for Windows XP. ScanOther leaves out Recent and Cookies, whose XP
+    ''' folders are not checked for before GetFiles.
+    ''' </summary>
+    Private Sub Scan()
+        Clean(New Action() {AddressOf CleanTmp_Click, AddressOf CleanWeb_Click, AddressOf CleanDownloads_Click, AddressOf CleanOffice_Click, AddressOf CleanRecent_Click, AddressOf CleanCook_Click}, _
+              New System.Windows.Forms.PictureBox() {PicTempNS, PicWebNS, PicDownNS, picOffNS, picRecNS, picCookNS})
+    End Sub
+
+    Private Sub ScanOther()
+        Clean(New Action() {AddressOf CleanTmp_Click, AddressOf CleanWeb_Click, AddressOf CleanDownloads_Click, AddressOf CleanOffice_Click}, _
+              New System.Windows.Forms.PictureBox() {PicTempNS, PicWebNS, PicDownNS, picOffNS})
+    End Sub
+
+    ''' <summary>
+    ''' Runs the cleaners in turn and shows the NS box of each one that returns. An exception out
+    ''' of a cleaner stops the scan and calls Fail.
+    ''' </summary>
+    Private Sub Clean(ByVal Cleaners() As Action, ByVal Done() As System.Windows.Forms.PictureBox)
+        progBar.Maximum = Cleaners.Length
+        progBar.Value = 0
+        progBar.Visible = True
+        picWait.Visible = True
+        Try
+            For n As Integer = 0 To Cleaners.Length - 1
+                Cleaners(n)()
+                progBar.Value += 1
+                Done(n).Visible = True
+            Next
+        Catch ex As System.Exception
+            Fail()
+        End Try
+    End Sub
+
+    Private Sub cmdLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLog.Click
+        lstLog.Visible = True
     End Sub
 
 End Class
