@@ -1,8 +1,3 @@
-Imports System.IO
-Imports System.Windows.Forms
-Imports CleanMe
-Imports Xunit
-
 ''' <summary>
 ''' Each test lays out a drive of its own in the TMPDIR that the test command made, points
 ''' SystemDrive at it and clicks through frmMain as the program shows it.
