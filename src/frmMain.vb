@@ -85,47 +85,64 @@ Partial Public Class frmMain
 
     Private Sub CleanTmp_Click()
         Dim FileName As String
-        ' These single-file blocks have no Try. An exception from FileLen or Delete leaves the
-        ' method, and the loops below do not run.
         If My.Computer.FileSystem.FileExists(Drive & "WINDOWS\setupapi.log") Then
-            fname = Drive & "WINDOWS\setupapi.log"
-            fln = FileLen(Trim(fname))
-            result = CInt(fln / 1024) & "KB"
-            lstLog.Items.Add(Drive & "WINDOWS\setupapi.log" & "   Size :      " & result)
-            i += fln
-            Log &= Drive & "WINDOWS\setupapi.log" & "   Size :      " & result
-            IO.File.Delete(Drive & "WINDOWS\setupapi.log")
-
+            Try
+                fname = Drive & "WINDOWS\setupapi.log"
+                fln = FileLen(Trim(fname))
+                result = CInt(fln / 1024) & "KB"
+                lstLog.Items.Add(Drive & "WINDOWS\setupapi.log" & "   Size :      " & result)
+                Log &= vbCrLf & Drive & "WINDOWS\setupapi.log" & "   Size :      " & result
+                IO.File.Delete(Drive & "WINDOWS\setupapi.log")
+                i += fln
+            Catch ex As System.Exception
+                Exception = ex.Message
+                lstLog.Items.Add(Exception)
+            End Try
         End If
         If My.Computer.FileSystem.FileExists(Drive & "WINDOWS\Debug\UserMode\userenv.log") Then
-            fname = Drive & "WINDOWS\Debug\UserMode\userenv.log"
-            fln = FileLen(Trim(fname))
-            result = CInt(fln / 1024) & "KB"
-            lstLog.Items.Add(Drive & "WINDOWS\Debug\UserMode\userenv.log" & "   Size :      " & result)
-            i += fln
-            Log &= Drive & "WINDOWS\Debug\UserMode\userenv.log" & "   Size :      " & result
-            IO.File.Delete(Drive & "WINDOWS\Debug\UserMode\userenv.log")
+            Try
+                fname = Drive & "WINDOWS\Debug\UserMode\userenv.log"
+                fln = FileLen(Trim(fname))
+                result = CInt(fln / 1024) & "KB"
+                lstLog.Items.Add(Drive & "WINDOWS\Debug\UserMode\userenv.log" & "   Size :      " & result)
+                Log &= vbCrLf & Drive & "WINDOWS\Debug\UserMode\userenv.log" & "   Size :      " & result
+                IO.File.Delete(Drive & "WINDOWS\Debug\UserMode\userenv.log")
+                i += fln
+            Catch ex As System.Exception
+                Exception = ex.Message
+                lstLog.Items.Add(Exception)
+            End Try
         End If
         If My.Computer.FileSystem.FileExists(Drive & "WINDOWS\system32\wbem\Logs\wbemess.log") Then
-            fname = Drive & "WINDOWS\system32\wbem\Logs\wbemess.log"
-            fln = FileLen(Trim(fname))
-            result = CInt(fln / 1024) & "KB"
-            lstLog.Items.Add(Drive & "WINDOWS\system32\wbem\Logs\wbemess.log" & "   Size :      " & result)
-            i += fln
-            Log &= Drive & "WINDOWS\system32\wbem\Logs\wbemess.log" & "   Size :      " & result
-            IO.File.Delete(Drive & "WINDOWS\system32\wbem\Logs\wbemess.log")
+            Try
+                fname = Drive & "WINDOWS\system32\wbem\Logs\wbemess.log"
+                fln = FileLen(Trim(fname))
+                result = CInt(fln / 1024) & "KB"
+                lstLog.Items.Add(Drive & "WINDOWS\system32\wbem\Logs\wbemess.log" & "   Size :      " & result)
+                Log &= vbCrLf & Drive & "WINDOWS\system32\wbem\Logs\wbemess.log" & "   Size :      " & result
+                IO.File.Delete(Drive & "WINDOWS\system32\wbem\Logs\wbemess.log")
+                i += fln
+            Catch ex As System.Exception
+                Exception = ex.Message
+                lstLog.Items.Add(Exception)
+            End Try
         End If
         If My.Computer.FileSystem.FileExists(Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log") Then
-            fname = Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log"
-            fln = FileLen(Trim(fname))
-            result = CInt(fln / 1024) & "KB"
-            lstLog.Items.Add(Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log" & "   Size :      " & result)
-            i += fln
-            Log &= Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log" & "   Size :      " & result
-            IO.File.Delete(Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log")
+            Try
+                fname = Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log"
+                fln = FileLen(Trim(fname))
+                result = CInt(fln / 1024) & "KB"
+                lstLog.Items.Add(Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log" & "   Size :      " & result)
+                Log &= vbCrLf & Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log" & "   Size :      " & result
+                IO.File.Delete(Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log")
+                i += fln
+            Catch ex As System.Exception
+                Exception = ex.Message
+                lstLog.Items.Add(Exception)
+            End Try
         End If
-        ' wbemess.log and wbemcore.log are already gone by this point, so this loop only picks up
-        ' the other top-level .log files and does not count those two twice.
+        ' wbemess.log and wbemcore.log are gone by this point unless their delete failed, and bytes
+        ' are counted only after a delete, so this loop does not count those two twice.
         For Each FileName In My.Computer.FileSystem.GetFiles(Drive & "WINDOWS\System32\wbem\Logs\", FileIO.SearchOption.SearchTopLevelOnly, "*.log")
             Try
                 fname = FileName
@@ -318,6 +335,7 @@ Partial Public Class frmMain
 #End Region
 
     Private Sub cmdScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdScan.Click
+        i = 0
         ' The choice between Scan and ScanOther rests only on "XP" appearing in the OS name.
         If My.Computer.Info.OSFullName.Contains("XP") Then
             Scan()

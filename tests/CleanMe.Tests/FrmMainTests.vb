@@ -82,7 +82,34 @@ Public Class FrmMainTests
             Assert.Equal(3.42.ToString() & " KB can be deleted", form.lblDone.Text)
             Assert.True(form.PicTempNS.Visible AndAlso form.PicWebNS.Visible AndAlso form.PicDownNS.Visible AndAlso form.picOffNS.Visible)
             Assert.False(form.picRecNS.Visible OrElse form.picCookNS.Visible OrElse form.picTempNo.Visible)
+            ' A second scan totals only what it finds itself.
+            Boxes(AddressOf form.cmdScan.PerformClick)
+            Assert.Equal("0 bytes can be deleted", form.lblDone.Text)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScanButton_GoesOnPastADeniedLog_AndTotalsPast2GB()
+        Dim root = NewDrive("WINDOWS\System32\wbem\Logs")
+        Dim denied = Put(Path.Combine(root, "WINDOWS", "setupapi.log"), 1024 * 1024)
+        Dim later = Put(root & "\WINDOWS\TEMP\setup.log", 1024)
+        Dim big = Put(Home & "\Downloads\big.iso", 1)
+        Using stream = File.OpenWrite(big)
+            stream.SetLength(3L * 1024 * 1024 * 1024)
+        End Using
+        ' Root may delete a read-only file, so the test asks for access to be denied with chattr.
+        Process.Start("chattr", "+i " & denied).WaitForExit()
+        Try
+            Using form = Show()
+                Assert.Equal(0, Boxes(AddressOf form.cmdScan.PerformClick))
+                Assert.True(File.Exists(denied))
+                Assert.False(File.Exists(later) OrElse File.Exists(big))
+                Assert.Equal("3072 MB can be deleted", form.lblDone.Text)
+                Assert.True(form.PicTempNS.Visible)
+            End Using
+        Finally
+            Process.Start("chattr", "-i " & denied).WaitForExit()
+        End Try
     End Sub
 
     <Fact>
