@@ -15,7 +15,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' This is the running byte total across every category.
     ''' </summary>
-    Dim i As Double
+    Dim Total As Double
     ''' <summary>
     ''' Log collects the report text built during the run. Exception keeps only the most recent
     ''' error message.
@@ -74,7 +74,7 @@ Partial Public Class frmMain
                     ' Bytes are counted only after Delete returns. A locked file is still listed
                     ' with its size, but its bytes stay out of the total and its error message
                     ' follows it in lstLog.
-                    i += fln
+                    Total += fln
                 Catch ex As System.Exception
                     Exception = ex.Message
                     lstLog.Items.Add(Exception)
@@ -93,7 +93,7 @@ Partial Public Class frmMain
                 lstLog.Items.Add(Drive & "WINDOWS\setupapi.log" & "   Size :      " & result)
                 Log &= vbCrLf & Drive & "WINDOWS\setupapi.log" & "   Size :      " & result
                 IO.File.Delete(Drive & "WINDOWS\setupapi.log")
-                i += fln
+                Total += fln
             Catch ex As System.Exception
                 Exception = ex.Message
                 lstLog.Items.Add(Exception)
@@ -107,7 +107,7 @@ Partial Public Class frmMain
                 lstLog.Items.Add(Drive & "WINDOWS\Debug\UserMode\userenv.log" & "   Size :      " & result)
                 Log &= vbCrLf & Drive & "WINDOWS\Debug\UserMode\userenv.log" & "   Size :      " & result
                 IO.File.Delete(Drive & "WINDOWS\Debug\UserMode\userenv.log")
-                i += fln
+                Total += fln
             Catch ex As System.Exception
                 Exception = ex.Message
                 lstLog.Items.Add(Exception)
@@ -121,7 +121,7 @@ Partial Public Class frmMain
                 lstLog.Items.Add(Drive & "WINDOWS\system32\wbem\Logs\wbemess.log" & "   Size :      " & result)
                 Log &= vbCrLf & Drive & "WINDOWS\system32\wbem\Logs\wbemess.log" & "   Size :      " & result
                 IO.File.Delete(Drive & "WINDOWS\system32\wbem\Logs\wbemess.log")
-                i += fln
+                Total += fln
             Catch ex As System.Exception
                 Exception = ex.Message
                 lstLog.Items.Add(Exception)
@@ -135,7 +135,7 @@ Partial Public Class frmMain
                 lstLog.Items.Add(Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log" & "   Size :      " & result)
                 Log &= vbCrLf & Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log" & "   Size :      " & result
                 IO.File.Delete(Drive & "WINDOWS\system32\wbem\Logs\wbemcore.log")
-                i += fln
+                Total += fln
             Catch ex As System.Exception
                 Exception = ex.Message
                 lstLog.Items.Add(Exception)
@@ -151,7 +151,7 @@ Partial Public Class frmMain
                 lstLog.Items.Add(FileName & "   Size :      " & result)
                 Log &= vbCrLf & FileName & "   Size :      " & result
                 IO.File.Delete(FileName)
-                i += fln
+                Total += fln
             Catch ex As System.Exception
                 Exception = ex.Message
                 lstLog.Items.Add(Exception)
@@ -165,7 +165,7 @@ Partial Public Class frmMain
                 lstLog.Items.Add(FileName & "   Size :      " & result)
                 Log &= vbCrLf & FileName & "   Size :      " & result
                 IO.File.Delete(FileName)
-                i += fln
+                Total += fln
             Catch ex As System.Exception
                 Exception = ex.Message
                 lstLog.Items.Add(Exception)
@@ -181,7 +181,7 @@ Partial Public Class frmMain
                 lstLog.Items.Add(FileName & "   Size :      " & result)
                 Log &= vbCrLf & FileName & "   Size :      " & result
                 IO.File.Delete(FileName)
-                i += fln
+                Total += fln
             Catch ex As System.Exception
                 Exception = ex.Message
                 lstLog.Items.Add(Exception)
@@ -195,7 +195,7 @@ Partial Public Class frmMain
                 lstLog.Items.Add(FileName & "   Size :      " & result)
                 Log &= vbCrLf & FileName & "   Size :      " & result
                 IO.File.Delete(FileName)
-                i += fln
+                Total += fln
             Catch ex As System.Exception
                 Exception = ex.Message
                 lstLog.Items.Add(Exception)
@@ -211,7 +211,7 @@ Partial Public Class frmMain
                 lstLog.Items.Add(FileName & "   Size :      " & result)
                 Log &= vbCrLf & FileName & "   Size :      " & result
                 IO.File.Delete(FileName)
-                i += fln
+                Total += fln
             Catch ex As System.Exception
                 Exception = ex.Message
                 lstLog.Items.Add(Exception)
@@ -258,7 +258,7 @@ Partial Public Class frmMain
                     lstLog.Items.Add(FileName & "   Size :      " & result)
                     Log &= vbCrLf & FileName & "   Size :      " & result
                     IO.File.Delete(FileName)
-                    i += fln
+                    Total += fln
                 Catch ex As System.Exception
                     Exception = ex.Message
                     lstLog.Items.Add(Exception)
@@ -281,7 +281,7 @@ Partial Public Class frmMain
                 lstLog.Items.Add(FileName & "   Size :      " & result)
                 Log &= vbCrLf & FileName & "   Size :      " & result
                 IO.File.Delete(FileName)
-                i += fln
+                Total += fln
             Catch ex As System.Exception
                 Exception = ex.Message
                 lstLog.Items.Add(Exception)
@@ -302,7 +302,7 @@ Partial Public Class frmMain
                     lstLog.Items.Add(FileName & "   Size :      " & result)
                     Log &= vbCrLf & FileName & "   Size :      " & result
                     IO.File.Delete(FileName)
-                    i += fln
+                    Total += fln
                 Catch ex As System.Exception
                     Exception = ex.Message
                     lstLog.Items.Add(Exception)
@@ -325,7 +325,7 @@ Partial Public Class frmMain
                 lstLog.Items.Add(FileName & "   Size :      " & result)
                 Log &= vbCrLf & FileName & "   Size :      " & result
                 IO.File.Delete(FileName)
-                i += fln
+                Total += fln
             Catch ex As System.Exception
                 Exception = ex.Message
                 lstLog.Items.Add(Exception)
@@ -335,7 +335,7 @@ Partial Public Class frmMain
 #End Region
 
     Private Sub cmdScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdScan.Click
-        i = 0
+        Total = 0
         ' The choice between Scan and ScanOther rests only on "XP" appearing in the OS name.
         If My.Computer.Info.OSFullName.Contains("XP") Then
             Scan()
@@ -346,15 +346,15 @@ Partial Public Class frmMain
         lblDone.Visible = True
         cmdLog.Visible = True
         picWait.Visible = False
-        ' i holds the byte total here: 3,500,000 bytes is shown as "3.34 MB".
-        If i > 1024 * 1024 Then
-            i = i / 1024 / 1024
-            lblDone.Text = (Math.Round(i, 2)) & " MB can be deleted"
-        ElseIf i > 1024 Then
-            i = i / 1024
-            lblDone.Text = (Math.Round(i, 2)) & " KB can be deleted"
+        ' Total holds the byte total here: 3,500,000 bytes is shown as "3.34 MB".
+        If Total > 1024 * 1024 Then
+            Total = Total / 1024 / 1024
+            lblDone.Text = (Math.Round(Total, 2)) & " MB can be deleted"
+        ElseIf Total > 1024 Then
+            Total = Total / 1024
+            lblDone.Text = (Math.Round(Total, 2)) & " KB can be deleted"
         Else
-            lblDone.Text = (Math.Round(i, 2)) & " bytes can be deleted"
+            lblDone.Text = (Math.Round(Total, 2)) & " bytes can be deleted"
         End If
     End Sub
 
