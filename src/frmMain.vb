@@ -55,7 +55,7 @@ Partial Public Class frmMain
     End Sub
 
 #Region "Temp"
-    Private Sub CleanDownloads_Click()
+    Private Sub CleanDownloads()
         Dim FileName As String
         If IO.Directory.Exists(Documents & "\Downloads") Then
             ' Downloads is searched in every subfolder, and every file found there is deleted.
@@ -83,7 +83,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub CleanTmp_Click()
+    Private Sub CleanTmp()
         Dim FileName As String
         If My.Computer.FileSystem.FileExists(Drive & "WINDOWS\setupapi.log") Then
             Try
@@ -245,7 +245,7 @@ Partial Public Class frmMain
         picAppNO.Visible = True
     End Sub
 
-    Private Sub CleanWeb_Click()
+    Private Sub CleanWeb()
         Dim FileName As String
         ' Browser cache path is built from the profile folder named by My.Settings.Name. The
         ' existence check skips the whole category when that folder is absent.
@@ -269,7 +269,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Recent"
-    Private Sub CleanRecent_Click()
+    Private Sub CleanRecent()
         Dim FileName As String
         ' There is no existence check here, so a missing Recent folder makes GetFiles throw out of
         ' this method.
@@ -291,7 +291,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Office"
-    Private Sub CleanOffice_Click()
+    Private Sub CleanOffice()
         Dim FileName As String
         If My.Computer.FileSystem.DirectoryExists(Drive & "Documents and Settings\" & My.Settings.Name & "\Application Data\Microsoft\Office\Recent\") Then
             For Each FileName In My.Computer.FileSystem.GetFiles(Drive & "Documents and Settings\" & My.Settings.Name & "\Application Data\Microsoft\Office\Recent\", FileIO.SearchOption.SearchAllSubDirectories, "*")
@@ -313,7 +313,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "Cookies"
-    Private Sub CleanCook_Click()
+    Private Sub CleanCook()
         Dim FileName As String
         ' There is no existence check here either, so a missing Cookies folder makes GetFiles
         ' throw out of this method.
@@ -363,12 +363,12 @@ Partial Public Class frmMain
     ''' folders are not checked for before GetFiles.
     ''' </summary>
     Private Sub Scan()
-        Clean(New Action() {AddressOf CleanTmp_Click, AddressOf CleanWeb_Click, AddressOf CleanDownloads_Click, AddressOf CleanOffice_Click, AddressOf CleanRecent_Click, AddressOf CleanCook_Click}, _
+        Clean(New Action() {AddressOf CleanTmp, AddressOf CleanWeb, AddressOf CleanDownloads, AddressOf CleanOffice, AddressOf CleanRecent, AddressOf CleanCook}, _
               New System.Windows.Forms.PictureBox() {PicTempNS, PicWebNS, PicDownNS, picOffNS, picRecNS, picCookNS})
     End Sub
 
     Private Sub ScanOther()
-        Clean(New Action() {AddressOf CleanTmp_Click, AddressOf CleanWeb_Click, AddressOf CleanDownloads_Click, AddressOf CleanOffice_Click}, _
+        Clean(New Action() {AddressOf CleanTmp, AddressOf CleanWeb, AddressOf CleanDownloads, AddressOf CleanOffice}, _
               New System.Windows.Forms.PictureBox() {PicTempNS, PicWebNS, PicDownNS, picOffNS})
     End Sub
 
